@@ -39,6 +39,15 @@ Public Class WebForm1
             'Get just the filename, no path.
             Dim strFileName As String = Path.GetFileName(strFullName)
 
+            'Save no file that the server runs or guards, such as a page or the application's own files.
+            Dim handlers As HttpHandlersSection = WebConfigurationManager.GetSection("system.web/httpHandlers")
+            For Each handler As HttpHandlerAction In handlers.Handlers
+                If handler.Path <> "*" AndAlso LCase(strFileName) Like LCase(handler.Path) Then
+                    lblMsg.Text = "Files of this type cannot be uploaded."
+                    Exit Sub
+                End If
+            Next
+
             'Save the sent file to the application's root directory.
             filUpload.PostedFile.SaveAs(Request.MapPath(Request.ApplicationPath) & "\" & strFileName)
 

@@ -24,6 +24,15 @@ Public Class FileUploadTests
     End Sub
 
     <Fact>
+    Public Sub UploadOfAPageIsRefusedAndNotSaved()
+        Dim page = Host.Upload(Host.Get("FileUpload.aspx"), "upload.aspx")
+
+        Assert.Contains("Files of this type cannot be uploaded.", page)
+        Assert.DoesNotContain("<option", page)
+        Assert.False(File.Exists(Path.Combine(Host.Root, "src", "upload.aspx")))
+    End Sub
+
+    <Fact>
     Public Sub ViewRedirectsToTheSelectedFile()
         Dim page = Host.Upload(Host.Get("FileUpload.aspx"), "view.txt")
         Dim response = Host.Post("FileUpload.aspx", page, {"lstServerFiles", "view.txt", "butView", "View"})
