@@ -15,21 +15,15 @@ Public Class FileUploadTests
         Assert.Contains("<option selected=""selected"" value=""upload-b.txt"">", page)
     End Sub
 
-    <Fact>
-    Public Sub UploadThatCannotBeWrittenShowsThePermissionsMessageAndAddsNothing()
-        Dim page = Host.Upload(Host.Get("FileUpload.aspx"), "bin")
+    <Theory>
+    <InlineData("bin", "You must set the permissions on the server")>
+    <InlineData("upload.aspx", "Files of this type cannot be uploaded.")>
+    Public Sub UploadThatIsNotSavedShowsItsMessageAndAddsNothing(fileName As String, message As String)
+        Dim page = Host.Upload(Host.Get("FileUpload.aspx"), fileName)
 
-        Assert.Contains("You must set the permissions on the server", page)
+        Assert.Contains(message, page)
         Assert.DoesNotContain("<option", page)
-    End Sub
-
-    <Fact>
-    Public Sub UploadOfAPageIsRefusedAndNotSaved()
-        Dim page = Host.Upload(Host.Get("FileUpload.aspx"), "upload.aspx")
-
-        Assert.Contains("Files of this type cannot be uploaded.", page)
-        Assert.DoesNotContain("<option", page)
-        Assert.False(File.Exists(Path.Combine(Host.Root, "src", "upload.aspx")))
+        Assert.False(File.Exists(Path.Combine(Host.Root, "src", fileName)))
     End Sub
 
     <Fact>
